@@ -18,11 +18,12 @@ Module functions
             mainform.Cursor = Cursors.WaitCursor
             ' Newlines are stripped so that "." in the patterns below, which does not match line
             ' breaks, can span a tag broken over several lines.
-            httpResponse = httpRequest.DownloadString(URL).Replace(vbNewLine, "")
+            httpResponse = httpRequest.DownloadString(URL).Replace(vbCr, "").Replace(vbLf, "")
         Catch e As Net.WebException
             MsgBox("Abfrageserver nicht erreichbar", MsgBoxStyle.Critical)
             mainform.Cursor = Cursors.Default
         End Try
+        httpRequest.Dispose()
 
         mainform.Cursor = Cursors.Default
 
@@ -40,11 +41,11 @@ Module functions
         Dim tla As String
         Dim port2238 As String
 
-        tla = portRegEx_tla.Matches(htmlResponse)(0).ToString
+        tla = portRegEx_tla.Match(htmlResponse).ToString
         ' The server status entry is removed before the 2238 search, so the greedy 2238 pattern
         ' cannot match text that belongs to that entry.
         htmlResponse = portRegEx_tla.Replace(htmlResponse, "")
-        port2238 = portRegEx_2238.Matches(htmlResponse)(0).ToString()
+        port2238 = portRegEx_2238.Match(htmlResponse).ToString()
 
         ' status tla
         If (tla.IndexOf("offline") > 0) Then

@@ -20,7 +20,7 @@ Public Class StatusTests
         listener.BeginGetContext(
             Sub(result)
                 Dim response = listener.EndGetContext(result).Response
-                Dim page = System.Text.Encoding.UTF8.GetBytes("<img src=""offline.png""> FOnline: The Life After<br>" &
+                Dim page = System.Text.Encoding.UTF8.GetBytes("<img src=""offline.png"">" & vbLf & " FOnline: The Life After<br>" &
                                                        vbNewLine & "<img src=""online.png""> FOnline: 2238<br>")
                 response.OutputStream.Write(page, 0, page.Length)
                 response.Close()
@@ -39,5 +39,8 @@ Public Class StatusTests
         extractData("<img src=""ok.png""> FOnline: The Life After<br><img src=""offline.png""> FOnline: 2238")
         Expect(form.label_status_tla, "UNKNOWN", Color.Yellow)
         Expect(form.label_status_2238, "OFFLINE", Color.Red)
+        extractData("<h1>502 Bad Gateway</h1>")
+        Expect(form.label_status_tla, "UNKNOWN", Color.Yellow)
+        Expect(form.label_status_2238, "UNKNOWN", Color.Yellow)
     End Sub
 End Class
