@@ -36,22 +36,22 @@ Module functions
     Function extractData(ByVal htmlResponse As String)
         Dim reg_tla As String = "<img src=.o.*.FOnline: The Life After<"
         Dim reg_2238 As String = "<img src=.o.*.FOnline: 2238"
-        Dim portRegEx_tla As Regex = New Regex(reg_tla)
-        Dim portRegEx_2238 As Regex = New Regex(reg_2238)
-        Dim tla As String
-        Dim port2238 As String
+        Dim statusRegEx_tla As Regex = New Regex(reg_tla)
+        Dim statusRegEx_2238 As Regex = New Regex(reg_2238)
+        Dim status_tla As String
+        Dim status_2238 As String
 
-        tla = portRegEx_tla.Match(htmlResponse).ToString
-        ' The server status entry is removed before the 2238 search, so the greedy 2238 pattern
+        status_tla = statusRegEx_tla.Match(htmlResponse).ToString
+        ' The Life After entry is removed before the 2238 search, so the greedy 2238 pattern
         ' cannot match text that belongs to that entry.
-        htmlResponse = portRegEx_tla.Replace(htmlResponse, "")
-        port2238 = portRegEx_2238.Match(htmlResponse).ToString()
+        htmlResponse = statusRegEx_tla.Replace(htmlResponse, "")
+        status_2238 = statusRegEx_2238.Match(htmlResponse).ToString()
 
         ' status tla
-        If (tla.IndexOf("offline") > 0) Then
+        If (status_tla.IndexOf("offline") > 0) Then
             mainform.label_status_tla.Text = "OFFLINE"
             mainform.label_status_tla.ForeColor = Drawing.Color.Red
-        ElseIf (tla.IndexOf("online") > 0) Then
+        ElseIf (status_tla.IndexOf("online") > 0) Then
             mainform.label_status_tla.Text = "ONLINE"
             mainform.label_status_tla.ForeColor = Drawing.Color.Green
         Else
@@ -60,10 +60,10 @@ Module functions
         End If
 
         ' status 2238
-        If (port2238.IndexOf("offline") > 0) Then
+        If (status_2238.IndexOf("offline") > 0) Then
             mainform.label_status_2238.Text = "OFFLINE"
             mainform.label_status_2238.ForeColor = Drawing.Color.Red
-        ElseIf (port2238.IndexOf("online") > 0) Then
+        ElseIf (status_2238.IndexOf("online") > 0) Then
             mainform.label_status_2238.Text = "ONLINE"
             mainform.label_status_2238.ForeColor = Drawing.Color.Green
         Else
